@@ -17,10 +17,10 @@ Partial Public Class frmMain
     Dim titleredobutstate As Boolean = False
     Dim titlepastebutstate As Boolean = False
 
-    Dim gfxcolorfillstate As Boolean = False, titlecolorfillstate As Boolean = False
+    Dim gfxcolorfillstate As Boolean = False
 
-    Dim searchString As String = "", searchcurrentloc As Boolean = True
-    Dim boolTextEditorLoaded = False, boolundoredo As Boolean = False
+    Dim searchString As String = ""
+    Dim boolTextEditorLoaded = False
     Dim boolSupressNotify As Boolean = False
 
     'stores whether the user is erasing maze squares

@@ -84,6 +84,27 @@ Partial Public Class frmMain
             LoadROM()
         End If
 
+        SetEmulatorMenus()
+
+        ToolStripButtonPlus.Image = ImageList1.Images("NormalGhost")
+        lblInstructions.Text = CType(_INSTRUCTIONS, String)
+
+        If frmSplashScreen.Visible = True Then
+            ' Any error while closing the splash is ignored so loading still finishes.
+            Try
+                frmSplashScreen.Close()
+            Catch ex As Exception
+
+            End Try
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows the emulator and editor that PacmanConstructionSet.ini names in the Debug menu and
+    ''' the toolbar.
+    ''' </summary>
+    Private Sub SetEmulatorMenus()
         If Not EMULATOR = "" Then
             ' Replace is case-sensitive and removes every ".exe". "C:\emu\mame.exe" shows "Run in
             ' mame", but "MAME.EXE" keeps its extension.
@@ -141,19 +162,6 @@ Partial Public Class frmMain
             ToolStripMenuItemHOM.ToolTipText = "not set"
             ToolStripMenuItemHOM.Enabled = False
         End If
-
-        ToolStripButtonPlus.Image = ImageList1.Images("NormalGhost")
-        lblInstructions.Text = CType(_INSTRUCTIONS, String)
-
-        If frmSplashScreen.Visible = True Then
-            ' Any error while closing the splash is ignored so loading still finishes.
-            Try
-                frmSplashScreen.Close()
-            Catch ex As Exception
-
-            End Try
-        End If
-
     End Sub
 
     ''' <summary>

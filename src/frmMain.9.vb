@@ -132,7 +132,7 @@ Partial Public Class frmMain
         ' Header cells are left to default painting. All other cells are drawn here, and e.Handled
         ' stops the grid from painting over them.
         If e.RowIndex = -1 Or e.ColumnIndex = -1 Then Return
-        Using cellBrush, cellPen
+        Using brushResource As IDisposable = cellBrush, penResource As IDisposable = cellPen
             If dgv.Item(e.ColumnIndex, e.RowIndex).Selected = True Then
                 e.Graphics.FillRectangle(New SolidBrush(dgvSprite.DefaultCellStyle.SelectionBackColor), e.CellBounds)
                 ' Selected cells get the selection colour, and the edge helpers receive a pen in

@@ -1,0 +1,6 @@
+''' <summary>
+''' Shown while frmMain loads; frmMain_Load closes it.
+''' </summary>
+Public Class frmSplashScreen
+
+End Class

@@ -1,0 +1,75 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's forms on one thread with a message loop, as the program does, and answers
+''' the modal message boxes they open.
+''' </summary>
+Public Module Ui
+    Private uiThread As Thread
+    Private host As Form
+    Private ReadOnly ready As New ManualResetEvent(False)
+
+    ''' <summary>The buttons to press in the next message boxes; OK (or Yes) when empty.</summary>
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>The text of every message box answered.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    Private Sub Start()
+        If uiThread IsNot Nothing Then Return
+        uiThread = New Thread(Sub()
+                                  host = New Form With {.ShowInTaskbar = False}
+                                  Dim handle As IntPtr = host.Handle
+                                  Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+                                  AddHandler timer.Tick, AddressOf AnswerMessageBoxes
+                                  timer.Start()
+                                  ready.Set()
+                                  Application.Run()
+                              End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    ''' <summary>Runs an action on the forms' thread and waits for it.</summary>
+    Public Sub Run(ByVal action As Action)
+        Start()
+        Dim err As Exception = Nothing
+        host.Invoke(New Action(Sub()
+                                   Try
+                                       action()
+                                   Catch ex As Exception
+                                       err = ex
+                                   End Try
+                               End Sub))
+        If err IsNot Nothing Then Throw New Exception(err.ToString, err)
+    End Sub
+
+    Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.GetType.Name <> "MessageBoxForm" Then Continue For
+            Dim field = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Messages.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
+            Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.None)
+            Dim buttons = f.Controls.OfType(Of Button).ToList
+            Dim chosen = buttons.FirstOrDefault(Function(b) b.DialogResult = answer)
+            If chosen Is Nothing Then chosen = buttons.FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.DialogResult = DialogResult.OK)
+            chosen.PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>The program's main form, as the program creates it (its default instance), shown.</summary>
+    Public Function Main() As frmMain
+        Dim f As frmMain = Nothing
+        Run(Sub()
+                f = PacmanConstructionSet.My.MyProject.Forms.frmMain
+                If Not f.Visible Then f.Show()
+            End Sub)
+        Return f
+    End Function
+
+    ''' <summary>Calls a private member of the form, such as an event handler.</summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Function
+End Module
