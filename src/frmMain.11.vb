@@ -48,6 +48,8 @@ Partial Public Class frmMain
 
     Private Sub dgvText_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvText.CellValueChanged
         If dgvText.CurrentCell.RowIndex < 0 Or dgvText.CurrentCell.ColumnIndex < 0 Then Exit Sub
+        ' A cell left unchanged (its edit ending on a new ROM or tab) writes nothing.
+        If dgvText.Item(e.ColumnIndex, e.RowIndex).Value.ToString() = getChrW(BIN((e.RowIndex * 16) + e.ColumnIndex)) Then Exit Sub
 
         ' Undo and redo set boolundoredo so that replaying a change does not record a new undo
         ' step.

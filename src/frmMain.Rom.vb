@@ -14,8 +14,8 @@ Partial Public Class frmMain
     ''' and the Graphics, Title and Text tabs. A file getRomType doesn't know loads nothing.
     ''' </summary>
     Public Sub LoadROM()
-        Dim romType As Integer = getRomType(FILENAME)
-        If romType = 99 Then
+        Dim newType As Integer = getRomType(FILENAME)
+        If newType = 99 Then
             MessageBox.Show(FILENAME & " is not a Pac-man ROM this program knows.", "Unknown ROM", MessageBoxButtons.OK, MessageBoxIcon.Error)
             FILENAME = romFileLoaded
             Exit Sub
@@ -27,7 +27,7 @@ Partial Public Class frmMain
             data = data.Skip(128).ToArray
         End If
         BIN = data
-        ROMTYPE = romType
+        ROMTYPE = newType
         romFileLoaded = FILENAME
         SetupRom(ROMTYPE)
 

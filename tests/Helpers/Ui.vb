@@ -11,6 +11,8 @@ Public Module Ui
 
     ''' <summary>The buttons to press in the next message boxes; OK (or Yes) when empty.</summary>
     Public ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>What to do with the next dialogs (other than message boxes), in order.</summary>
+    Public ReadOnly Dialogs As New Queue(Of Action(Of Form))
     ''' <summary>The text of every message box answered.</summary>
     Public ReadOnly Messages As New List(Of String)
 
@@ -45,15 +47,25 @@ Public Module Ui
         If err IsNot Nothing Then Throw New Exception(err.ToString, err)
     End Sub
 
+    Private handled As New HashSet(Of Form)
+
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        handled.RemoveWhere(Function(x) Not x.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            If f.GetType.Name <> "MessageBoxForm" Then Continue For
+            If f.GetType.Name <> "MessageBoxForm" Then
+                If f.Modal AndAlso f.Visible AndAlso Dialogs.Count > 0 AndAlso Not handled.Contains(f) Then
+                    handled.Add(f)
+                    Dialogs.Dequeue()(f)
+                End If
+                Continue For
+            End If
             Dim field = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Messages.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
             Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.None)
             Dim buttons = f.Controls.OfType(Of Button).ToList
             Dim chosen = buttons.FirstOrDefault(Function(b) b.DialogResult = answer)
-            If chosen Is Nothing Then chosen = buttons.FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.DialogResult = DialogResult.OK)
+            If chosen Is Nothing Then chosen = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer.ToString)
+            If chosen Is Nothing Then chosen = buttons.First
             chosen.PerformClick()
         Next
     End Sub
@@ -64,9 +76,22 @@ Public Module Ui
         Run(Sub()
                 f = PacmanConstructionSet.My.MyProject.Forms.frmMain
                 If Not f.Visible Then f.Show()
+                While f.ToolStripcbLives.Items.Count = 0
+                    Application.DoEvents()
+                End While
             End Sub)
         Return f
     End Function
+
+    ''' <summary>Answers the next Palette form with its cell (column, row).</summary>
+    Public Sub ChoosePaletteCell(ByVal column As Integer, ByVal row As Integer)
+        Dialogs.Enqueue(Sub(f) CallPrivate(f, "dgv_CellClick", CType(f, Palette).dgv, New DataGridViewCellEventArgs(column, row)))
+    End Sub
+
+    ''' <summary>Raises a control's event as the control does, through its protected On method.</summary>
+    Public Sub Raise(ByVal control As Object, ByVal onMethod As String, ByVal args As EventArgs)
+        control.GetType.GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {args.GetType}, Nothing).Invoke(control, New Object() {args})
+    End Sub
 
     ''' <summary>Calls a private member of the form, such as an event handler.</summary>
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
