@@ -85,7 +85,11 @@ Public Module Ui
 
     ''' <summary>Answers the next Palette form with its cell (column, row).</summary>
     Public Sub ChoosePaletteCell(ByVal column As Integer, ByVal row As Integer)
-        Dialogs.Enqueue(Sub(f) CallPrivate(f, "dgv_CellClick", CType(f, Palette).dgv, New DataGridViewCellEventArgs(column, row)))
+        Dialogs.Enqueue(Sub(f)
+                            Dim p As Palette = CType(f, Palette)
+                            p.dgv.CurrentCell = p.dgv(column, row)
+                            CallPrivate(p, "dgv_CellClick", p.dgv, New DataGridViewCellEventArgs(column, row))
+                        End Sub)
     End Sub
 
     ''' <summary>Raises a control's event as the control does, through its protected On method.</summary>
