@@ -264,7 +264,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub PacmanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-    Handles PacmanToolStripMenuItem.Click, PacmanCollectionToolStripMenuItem.Click, MsPacmanArcadeHackToolStripMenuItem.Click, _
+    Handles PacmanToolStripMenuItem.Click, PacmanCollectionToolStripMenuItem.Click, MsPacmanToolStripMenuItem.Click, MsPacmanArcadeHackToolStripMenuItem.Click, _
     JrPacmanToolStripMenuItem.Click, PacmanFastToolStripMenuItem.Click, MsPacmanFastToolStripMenuItem.Click, _
     MsPacAttackToolStripMenuItem.Click, HanglyManToolStripMenuItem.Click, DualPacmanToolStripMenuItem.Click, UltraPacmanToolStripMenuItem.Click, _
     PacmanPlusToolStripMenuItem.Click, PacPoluxToolStripMenuItem.Click, PacNestorToolStripMenuItem.Click, _

@@ -18,6 +18,7 @@ Public Module Ui
 
     Private Sub Start()
         If uiThread IsNot Nothing Then Return
+        Environment.SetEnvironmentVariable("PCS_STUB_LOG", IO.Path.Combine(IO.Path.GetTempPath, "pcs-tests", "stubs-" & Guid.NewGuid.ToString("N") & ".log"))
         uiThread = New Thread(Sub()
                                   host = New Form With {.ShowInTaskbar = False}
                                   Dim handle As IntPtr = host.Handle
@@ -31,6 +32,13 @@ Public Module Ui
         uiThread.IsBackground = True
         uiThread.Start()
         ready.WaitOne()
+        ' The forms are closed on their own thread before the runner ends.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() host.Invoke(New Action(Sub()
+                                                                                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                                                             f.Dispose()
+                                                                                         Next
+                                                                                         Application.ExitThread()
+                                                                                     End Sub))
     End Sub
 
     ''' <summary>Runs an action on the forms' thread and waits for it.</summary>
@@ -47,14 +55,14 @@ Public Module Ui
         If err IsNot Nothing Then Throw New Exception(err.ToString, err)
     End Sub
 
-    Private handled As New HashSet(Of Form)
+    'when each dialog was last answered: a dialog shown again gets the next answer half a second on
+    Private handled As New Dictionary(Of Form, Date)
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
-        handled.RemoveWhere(Function(x) Not x.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f.GetType.Name <> "MessageBoxForm" Then
-                If f.Modal AndAlso f.Visible AndAlso Dialogs.Count > 0 AndAlso Not handled.Contains(f) Then
-                    handled.Add(f)
+                If f.Modal AndAlso f.Visible AndAlso Dialogs.Count > 0 AndAlso (Not handled.ContainsKey(f) OrElse (Now - handled(f)).TotalMilliseconds > 500) Then
+                    handled(f) = Now
                     Dialogs.Dequeue()(f)
                 End If
                 Continue For
@@ -63,9 +71,10 @@ Public Module Ui
             Messages.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
             Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.None)
             Dim buttons = f.Controls.OfType(Of Button).ToList
-            Dim chosen = buttons.FirstOrDefault(Function(b) b.DialogResult = answer)
-            If chosen Is Nothing Then chosen = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer.ToString)
-            If chosen Is Nothing Then chosen = buttons.First
+            Dim chosen As Button = Nothing
+            For Each wanted As String In {answer.ToString, "Yes", "OK"}
+                If chosen Is Nothing Then chosen = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = wanted)
+            Next
             chosen.PerformClick()
         Next
     End Sub
@@ -91,6 +100,29 @@ Public Module Ui
                             CallPrivate(p, "dgv_CellClick", p.dgv, New DataGridViewCellEventArgs(column, row))
                         End Sub)
     End Sub
+
+    ''' <summary>Answers the next file dialog with a path.</summary>
+    Public Sub ChooseFile(ByVal path As String)
+        Dialogs.Enqueue(Sub(f)
+                            f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+                            f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+                        End Sub)
+    End Sub
+
+    ''' <summary>The lines the stand-ins in stubs/ have reported, waiting up to ten seconds for one that contains text.</summary>
+    Public Function StubReport(ByVal text As String) As String
+        Dim log As String = Environment.GetEnvironmentVariable("PCS_STUB_LOG")
+        For i As Integer = 1 To 100
+            If File.Exists(log) AndAlso File.ReadAllText(log).Contains(text) Then Return File.ReadAllText(log)
+            Threading.Thread.Sleep(100)
+        Next
+        Return If(File.Exists(log), File.ReadAllText(log), "")
+    End Function
+
+    ''' <summary>The stand-ins' folder.</summary>
+    Public Function Stubs() As String
+        Return IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "stubs"))
+    End Function
 
     ''' <summary>Raises a control's event as the control does, through its protected On method.</summary>
     Public Sub Raise(ByVal control As Object, ByVal onMethod As String, ByVal args As EventArgs)
