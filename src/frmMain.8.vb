@@ -400,7 +400,7 @@ Partial Public Class frmMain
                     cbSprite.SelectedIndex -= 1
                     dgvSprite.CurrentCell = dgvSprite.Item(dgvSprite.CurrentCell.ColumnIndex, 8)
                 End If
-            Case Is = "PageUp"
+            Case "PageUp", "Prior"
                 If dgvSprite.CurrentCell.RowIndex = 0 And cbSprite.SelectedIndex > 0 Then
                     cbSprite.SelectedIndex -= 1
                     dgvSprite.CurrentCell = dgvSprite.Item(dgvSprite.CurrentCell.ColumnIndex, 7)

@@ -26,7 +26,7 @@ Public Class RomTests
                    Assert.Equal(30, f.dgvTitle.RowCount)
                    Assert.Equal(64, f.dgvTitle.ColumnCount)
                    Assert.Equal(2048, f.dgvText.RowCount)
-                   Assert.Equal("P", f.dgvText(0, &H780).Value)
+                   Assert.Equal("p", f.dgvText(0, &H780).Value)
                    Assert.Equal("#", f.dgvMaze(1, 0).Tag)
                    Assert.True(f.ToolStrip1.Enabled And f.SaveToolStripMenuItem.Enabled And f.MazeOrderToolStripMenuItem.Enabled)
                End Sub)

@@ -78,7 +78,7 @@ Public Module RomBuilder
             rom(&H5000 + 81 + 256 * k) = CByte(If(k = 2 Or k = 3, &H14, 0))
             rom(&H5000 + 82 + 256 * k) = CByte({&H14, &H55, &H55, &H55, &H55, &H14}(k))
         Next
-        Dim message As String = "PACMAN 1UP HIGH SCORE"
+        Dim message As String = "pacman 1up high score"
         For i As Integer = 0 To message.Length - 1
             Dim ch As Char = message(i)
             rom(&H7800 + i) = CByte(If(ch = " "c, &H50, If(Char.IsDigit(ch), &H54 + AscW(ch) - 48, AscW(ch) - 3)))

@@ -1,0 +1,152 @@
+''' <summary>
+''' Issue 8: the Graphics, Title and Text tabs on a ROM the program loaded.
+''' </summary>
+Public Class EditorTests
+
+    Private Shared Function OnTab(ByVal romType As Integer, ByVal tab As Func(Of frmMain, TabPage)) As frmMain
+        Dim f As frmMain = RomTests.Load(RomBuilder.MakeRom(romType))
+        Ui.Run(Sub()
+                   f.TabControl1.SelectedTab = tab(f)
+                   If f.ToolStripButtonFill.Checked Then f.ToolStripButtonFill.PerformClick()
+               End Sub)
+        Return f
+    End Function
+
+    Private Shared Sub SelectOnly(ByVal dgv As DataGridView, ByVal ParamArray cells() As Point)
+        dgv.ClearSelection()
+        dgv.CurrentCell = dgv(cells(0).X, cells(0).Y)
+        For Each c As Point In cells
+            dgv(c.X, c.Y).Selected = True
+        Next
+    End Sub
+
+    Private Shared Sub ClickCell(ByVal dgv As DataGridView, ByVal col As Integer, ByVal row As Integer, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Ui.Raise(dgv, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(col, row, 0, 0, New MouseEventArgs(button, 1, 0, 0, 0)))
+    End Sub
+
+    ''' <summary>Makes a palette label the left mouse colour, as clicking L then the label does.</summary>
+    Private Shared Sub LeftMouseColor(ByVal f As frmMain, ByVal lbl As Label)
+        Ui.Raise(f.lblMouseLeft, "OnClick", EventArgs.Empty)
+        Ui.Raise(lbl, "OnClick", EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub PaintingASpritePixelWritesItsByteInBothLayouts()
+        For Each romType As Integer In {ROMTYPES.PACMAN, ROMS.Pacplus}
+            Dim f As frmMain = OnTab(romType, Function(g) g.tabGraphics)
+            Ui.Run(Sub()
+                       f.cbSprite.SelectedIndex = 3
+                       LeftMouseColor(f, f.lblColor3)
+                       SelectOnly(f.dgvSprite, New Point(0, 0))
+                       ClickCell(f.dgvSprite, 0, 0)
+                       Dim address As Integer = If(romType = ROMTYPES.PACMAN, &H5000 + 3 * 2 + 3840, &H5000 + 3 * 16)
+                       Assert.Equal(3, Globals.BIN(address) >> 6)
+                       Assert.Equal(f.lblColor3.BackColor, f.dgvSprite(0, 0).Style.BackColor)
+                       ' Row 15 is the lowest address in the 2D layout, the last pair in the 1D.
+                       SelectOnly(f.dgvSprite, New Point(7, 15))
+                       ClickCell(f.dgvSprite, 7, 15)
+                       address = If(romType = ROMTYPES.PACMAN, &H5000 + 3 * 2 + 1, &H5000 + 3 * 16 + 31)
+                       Assert.Equal(3, Globals.BIN(address) And 3)
+                   End Sub)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub KeysPaintTheSelectionFillStopsAtOtherColoursAndUndoRedo()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.tabGraphics)
+        Ui.Run(Sub()
+                   Dim all = From r In Enumerable.Range(0, 16) From c In Enumerable.Range(0, 8) Select New Point(c, r)
+                   SelectOnly(f.dgvSprite, all.ToArray)
+                   Ui.Raise(f.dgvSprite, "OnKeyDown", New KeyEventArgs(Keys.D1))
+                   SelectOnly(f.dgvSprite, Enumerable.Range(0, 16).Select(Function(r) New Point(3, r)).ToArray)
+                   Ui.Raise(f.dgvSprite, "OnKeyDown", New KeyEventArgs(Keys.D2))
+                   Assert.Equal(New Byte() {&H1, 0}, Globals.BIN.Skip(&H5000).Take(2).ToArray)
+                   f.ToolStripButtonFill.PerformClick()
+                   LeftMouseColor(f, f.lblColor3)
+                   SelectOnly(f.dgvSprite, New Point(0, 5))
+                   ClickCell(f.dgvSprite, 0, 5)
+                   Assert.Equal(New Byte() {&HFD, 0}, Globals.BIN.Skip(&H5000 + 10).Take(2).ToArray)
+                   Assert.Equal(New Byte() {&HFD, 0}, Globals.BIN.Skip(&H5000 + 30).Take(2).ToArray)
+                   f.ToolStripButtonFill.PerformClick()
+                   f.ToolStripMenuItemUndo.PerformClick()
+                   Assert.Equal(New Byte() {&H1, 0}, Globals.BIN.Skip(&H5000 + 10).Take(2).ToArray)
+                   f.ToolStripMenuItemRedo.PerformClick()
+                   Assert.Equal(New Byte() {&HFD, 0}, Globals.BIN.Skip(&H5000 + 10).Take(2).ToArray)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SpriteChoicePastTheEdgesAndThePaletteColours()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.tabGraphics)
+        Ui.Run(Sub()
+                   f.cbSprite.SelectedIndex = 5
+                   f.dgvSprite.CurrentCell = f.dgvSprite(2, 15)
+                   Ui.Raise(f.dgvSprite, "OnKeyDown", New KeyEventArgs(Keys.Next))
+                   Assert.Equal(6, f.cbSprite.SelectedIndex)
+                   f.dgvSprite.CurrentCell = f.dgvSprite(2, 0)
+                   Ui.Raise(f.dgvSprite, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+                   Assert.Equal(5, f.cbSprite.SelectedIndex)
+                   f.cbSprite.SelectedIndex = 6
+                   f.btnNext.PerformClick()
+                   f.btnPrevious.PerformClick()
+                   f.btnPrevious.PerformClick()
+                   Assert.Equal(5, f.tbSprite.Value)
+                   f.cbBank.SelectedIndex = 1
+                   Assert.Equal(0, f.cbSprite.SelectedIndex)
+                   Assert.Equal(Globals.BIN(&H6000) >> 6, Convert.ToInt32(CStr(f.dgvSprite(0, 0).Tag), 2))
+                   Ui.ChoosePaletteCell(4, 9)
+                   Ui.Raise(f.lblColor2, "OnClick", EventArgs.Empty)
+                   Assert.Equal("49", f.lblColor2.Tag)
+                   Assert.Equal(funcLib.GetColorCodefromHex("49", "NTSC"), f.lblColor2.BackColor)
+                   Assert.Equal(f.lblColor2.BackColor, f.lblTitleColor2.BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitlePixelsWriteTheirBytesAndTwinAreasShareThem()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.TabTitle)
+        Ui.Run(Sub()
+                   LeftMouseColor(f, f.lblColor3)
+                   SelectOnly(f.dgvTitle, New Point(33, 13))
+                   ClickCell(f.dgvTitle, 33, 13)
+                   ' Row 13 of columns 32-35 is title byte 199; its twin is columns 52-55.
+                   Assert.Equal(3, (Globals.BIN(&H5880 + 199) >> 4) And 3)
+                   Assert.Equal(f.lblColor3.BackColor, f.dgvTitle(53, 13).Style.BackColor)
+                   Assert.Same(f.dgvTitle(33, 13).Tag, f.dgvTitle(53, 13).Tag)
+                   Assert.Null(f.dgvTitle(40, 0).Tag)
+               End Sub)
+        f = OnTab(ROMList.JR, Function(g) g.TabTitle)
+        Ui.Run(Sub()
+                   Assert.Equal(68, f.dgvTitle.ColumnCount)
+                   LeftMouseColor(f, f.lblColor3)
+                   SelectOnly(f.dgvTitle, New Point(67, 17))
+                   ClickCell(f.dgvTitle, 67, 17)
+                   ' Row 17 comes from the last pass, which starts at $5880; column 67 is bits 0-1 of that byte, reversed.
+                   Assert.Equal(3, Globals.BIN(&H5880) And 3)
+               End Sub)
+        f = OnTab(ROMList.COOKIE, Function(g) g.TabTitle)
+        Ui.Run(Sub() Assert.True(Not f.dgvTitle.Rows(11).Visible And f.dgvTitle.Rows(12).Visible))
+    End Sub
+
+    <Fact>
+    Public Sub TextIsTypedInTheGamesCodeFoundAndUndone()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.TabText)
+        Ui.Run(Sub()
+                   f.dgvText.CurrentCell = f.dgvText(2, &H780)
+                   f.dgvText(2, &H780).Value = "Z"
+                   Assert.Equal(AscW("Z") - 3, CInt(Globals.BIN(&H7802)))
+                   f.ToolStripMenuItemUndo.PerformClick()
+                   Assert.Equal(AscW("c") - 3, CInt(Globals.BIN(&H7802)))
+                   Assert.Equal(&H55, f.getAsciiCode("1"))
+                   Assert.Equal("!", f.getChrW(&H78))
+                   f.txtSearch.Text = "HIGH"
+                   f.btnFind.PerformClick()
+                   Assert.Equal(New Point(11, &H780), New Point(f.dgvText.CurrentCell.ColumnIndex, f.dgvText.CurrentCell.RowIndex))
+                   Ui.Messages.Clear()
+                   f.txtSearch.Text = "QQQX"
+                   f.btnFind.PerformClick()
+                   Assert.Contains("Could not find another instance of:", Ui.Messages.Single)
+               End Sub)
+    End Sub
+
+End Class
