@@ -1,33 +1,8 @@
-Imports System.Threading
-
 ''' <summary>
 ''' Issue 7: the emulator, the editor, the browser and notepad (their stand-ins in stubs/),
 ''' difference files and the fast hack.
 ''' </summary>
 Public Class ProgramTests
-
-    ''' <summary>Starts the program as it starts, reads one menu text and closes it.</summary>
-    Private Shared Function TextOnNextStart(ByVal read As Func(Of frmMain, String)) As String
-        Dim result As String = Nothing
-        Dim t As New Thread(Sub()
-                                Dim app As New PacmanConstructionSet.My.MyApplication
-                                Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-                                AddHandler timer.Tick, Sub()
-                                                           Dim f = Application.OpenForms.OfType(Of frmMain).FirstOrDefault(Function(x) Not x.InvokeRequired)
-                                                           If f IsNot Nothing AndAlso f.Visible AndAlso f.ToolStripcbLives.Items.Count > 0 Then
-                                                               timer.Stop()
-                                                               result = read(f)
-                                                               f.Close()
-                                                           End If
-                                                       End Sub
-                                timer.Start()
-                                app.Run(New String() {})
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        t.Join(60000)
-        Return result
-    End Function
 
     <Fact>
     Public Sub SetEmulatorAndSetEditorWriteTheIniThatTheNextStartReads()
@@ -43,7 +18,7 @@ Public Class ProgramTests
                    End Sub)
             Assert.Contains("EMULATOR=" & Path.Combine(Ui.Stubs, "emulator"), File.ReadAllText("PacmanConstructionSet.ini"))
             Globals.EMULATOR = "" : Globals.HOM = "" : Globals.FILENAME = ""
-            Assert.Equal("Run in emulator|Open in Hack-o-Matic III", TextOnNextStart(Function(g) g.RunToolStripMenuItem.Text & "|" & g.ToolStripMenuItemHOM.Text))
+            Assert.Equal("Run in emulator|Open in Hack-o-Matic III", Ui.ReadOnStart(Function(g) g.RunToolStripMenuItem.Text & "|" & g.ToolStripMenuItemHOM.Text))
         Finally
             File.Delete("PacmanConstructionSet.ini")
         End Try

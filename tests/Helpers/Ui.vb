@@ -79,6 +79,29 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Starts the program as its start does, on a thread of its own, reads the main form once it shows and closes it; Nothing when it doesn't close.</summary>
+    Public Function ReadOnStart(ByVal read As Func(Of frmMain, String)) As String
+        Dim result As String = Nothing
+        Dim t As New Thread(Sub()
+                                Dim app As New PacmanConstructionSet.My.MyApplication
+                                Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler timer.Tick, Sub()
+                                                           Dim f = Application.OpenForms.OfType(Of frmMain).FirstOrDefault(Function(x) Not x.InvokeRequired)
+                                                           If f IsNot Nothing AndAlso f.Visible AndAlso f.ToolStripcbLives.Items.Count > 0 Then
+                                                               timer.Stop()
+                                                               result = read(f)
+                                                               f.Close()
+                                                           End If
+                                                       End Sub
+                                timer.Start()
+                                app.Run(New String() {})
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(60000) Then Return Nothing
+        Return result
+    End Function
+
     ''' <summary>The program's main form, as the program creates it (its default instance), shown.</summary>
     Public Function Main() As frmMain
         Dim f As frmMain = Nothing
