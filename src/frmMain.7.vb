@@ -34,6 +34,7 @@ Partial Public Class frmMain
 
             ' Text deletion blanks cells with a space and records no undo entry.
             Case TabText.Text
+                dgvText.EndEdit()
                 For Each txtCell In dgvText.SelectedCells
                     txtCell.Value = " "
                 Next
@@ -468,6 +469,8 @@ Partial Public Class frmMain
         Dim clip As cCell
         Dim clipdgv As DataGridView = dgvText
         With clipdgv
+            ' The current cell is being edited; its edit ends first so the pasted value stays.
+            .EndEdit()
             temprowsel = .CurrentCell.RowIndex
             tempcolsel = .CurrentCell.ColumnIndex
             ' Stored positions are ignored. Values are written in copy order starting at the

@@ -248,7 +248,7 @@ Partial Public Class frmMain
 
                 End Select
 
-                ToolStripButtonOutColor.ToolTipText = "Inner Color [$" & .SelectedHex & "]"
+                ToolStripButtonOutColor.ToolTipText = "Outer Color [$" & .SelectedHex & "]"
                 ToolStripButtonOutColor.Tag = .SelectedHex
 
                 dgvMaze.Refresh()
@@ -302,7 +302,7 @@ Partial Public Class frmMain
 
                 ' Dot cells are recoloured at once. The outer colour only repaints the grid.
                 RefreshDotColors(.dgv.CurrentCell.Style.BackColor)
-                ToolStripButtonDotColor.ToolTipText = "Inner Color [$" & .SelectedHex & "]"
+                ToolStripButtonDotColor.ToolTipText = "Dot Color [$" & .SelectedHex & "]"
 
                 ToolStripButtonDotColor.Tag = .SelectedHex
             End If

@@ -149,4 +149,92 @@ Public Class EditorTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SpriteCutCopyPasteDeleteAndBothFlips()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.tabGraphics)
+        Ui.Run(Sub()
+                   Dim start As Integer = &H5000
+                   Dim all = From r In Enumerable.Range(0, 16) From c In Enumerable.Range(0, 8) Select New Point(c, r)
+                   SelectOnly(f.dgvSprite, all.ToArray)
+                   Ui.Raise(f.dgvSprite, "OnKeyDown", New KeyEventArgs(Keys.D1))
+                   SelectOnly(f.dgvSprite, New Point(0, 0))
+                   Ui.Raise(f.dgvSprite, "OnKeyDown", New KeyEventArgs(Keys.D4))
+                   SelectOnly(f.dgvSprite, Enumerable.Range(0, 8).Select(Function(c) New Point(c, 0)).ToArray)
+                   f.HorizontalFlipToolStripMenuItem.PerformClick()
+                   Assert.Equal(New Byte() {0, 3}, Globals.BIN.Skip(start).Take(2).ToArray)
+                   SelectOnly(f.dgvSprite, Enumerable.Range(0, 16).Select(Function(r) New Point(7, r)).ToArray)
+                   f.VerticalFlipToolStripMenuItem.PerformClick()
+                   Assert.Equal(New Byte() {0, 0, 0, 3}, {Globals.BIN(start), Globals.BIN(start + 1), Globals.BIN(start + 30), Globals.BIN(start + 31)})
+                   SelectOnly(f.dgvSprite, New Point(7, 15))
+                   f.ToolStripMenuItemCopy.PerformClick()
+                   SelectOnly(f.dgvSprite, New Point(0, 1))
+                   f.ToolStripMenuItemPaste.PerformClick()
+                   Assert.Equal(&HC0, Globals.BIN(start + 2))
+                   SelectOnly(f.dgvSprite, New Point(0, 1))
+                   f.ToolStripMenuItemCut.PerformClick()
+                   Assert.Equal(0, Globals.BIN(start + 2))
+                   SelectOnly(f.dgvSprite, New Point(7, 15))
+                   f.ToolStripMenuItemDelete.PerformClick()
+                   Assert.Equal(0, Globals.BIN(start + 31))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitleCopyPasteDeleteAndFlip()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.TabTitle)
+        Ui.Run(Sub()
+                   Dim row0() As Point = Enumerable.Range(0, 4).Select(Function(c) New Point(c, 0)).ToArray
+                   SelectOnly(f.dgvTitle, row0)
+                   Ui.Raise(f.dgvTitle, "OnKeyDown", New KeyEventArgs(Keys.D1))
+                   SelectOnly(f.dgvTitle, New Point(0, 0))
+                   Ui.Raise(f.dgvTitle, "OnKeyDown", New KeyEventArgs(Keys.D4))
+                   Assert.Equal(&HC0, Globals.BIN(&H5880))
+                   SelectOnly(f.dgvTitle, row0)
+                   f.HorizontalFlipToolStripMenuItem.PerformClick()
+                   Assert.Equal(3, Globals.BIN(&H5880))
+                   SelectOnly(f.dgvTitle, New Point(3, 0))
+                   f.ToolStripMenuItemCopy.PerformClick()
+                   SelectOnly(f.dgvTitle, New Point(0, 1))
+                   f.ToolStripMenuItemPaste.PerformClick()
+                   Assert.Equal(3, Globals.BIN(&H5881) >> 6)
+                   SelectOnly(f.dgvTitle, New Point(0, 1))
+                   f.ToolStripMenuItemDelete.PerformClick()
+                   Assert.Equal(0, Globals.BIN(&H5881) >> 6)
+                   f.ToolStripMenuItemUndo.PerformClick()
+                   Assert.Equal(3, Globals.BIN(&H5881) >> 6)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TextFindNextEnterGotoAndTheClipboard()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.TabText)
+        Ui.Run(Sub()
+                   Dim code As Integer = f.getAsciiCode("p")
+                   Dim found = Enumerable.Range(0, Globals.BIN.Length).Where(Function(i) Globals.BIN(i) = code).Take(2).ToArray
+                   Dim at = Function() f.dgvText.CurrentCell.RowIndex * 16 + f.dgvText.CurrentCell.ColumnIndex
+                   f.txtSearch.Text = "p"
+                   f.btnFind.PerformClick()
+                   Assert.Equal(found(0), at())
+                   f.btnFindNext.PerformClick()
+                   Assert.Equal(found(1), at())
+                   f.txtSearch.Text = "high"
+                   Ui.Raise(f.txtSearch, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
+                   Assert.Equal(&H780B, at())
+                   Ui.Dialogs.Enqueue(Sub(d)
+                                          d.Controls.OfType(Of TextBox).First.Text = "$7805"
+                                          d.AcceptButton.PerformClick()
+                                      End Sub)
+                   f.GotoToolStripMenuItem.PerformClick()
+                   Assert.Equal(&H7805, at())
+                   SelectOnly(f.dgvText, New Point(0, &H780), New Point(1, &H780))
+                   f.ToolStripMenuItemTextCopy.PerformClick()
+                   SelectOnly(f.dgvText, New Point(4, &H781))
+                   f.ToolStripMenuItemTextPaste.PerformClick()
+                   Assert.Equal(New Byte() {Globals.BIN(&H7800), Globals.BIN(&H7801)}, Globals.BIN.Skip(&H7814).Take(2).ToArray)
+                   SelectOnly(f.dgvText, New Point(4, &H781))
+                   f.ToolStripMenuItemTextDelete.PerformClick()
+                   Assert.Equal(&H50, Globals.BIN(&H7814))
+               End Sub)
+    End Sub
+
 End Class

@@ -83,6 +83,26 @@ Public Class RomTests
     End Sub
 
     <Fact>
+    Public Sub OpenAndSaveAsGoThroughTheirFileDialogs()
+        Dim path As String = RomBuilder.MakeRom(ROMList.CRAZYOTTO)
+        Dim copy As String = IO.Path.Combine(IO.Path.GetDirectoryName(path), "copy.bin")
+        Dim f As frmMain = Ui.Main
+        Ui.Run(Sub()
+                   Ui.ChooseFile(path)
+                   f.OpenToolStripMenuItem.PerformClick()
+                   Assert.Equal(ROMList.CRAZYOTTO, Globals.ROMTYPE)
+                   Assert.False(f.dgvTitle.Enabled)
+                   f.ToolStripcbLives.SelectedIndex = 1
+                   Ui.ChooseFile(copy)
+                   f.SaveAsToolStripMenuItem.PerformClick()
+                   Assert.Equal(copy, Globals.FILENAME)
+                   Assert.Equal("copy.bin - Crazy Otto", f.ToolStripStatusLabelROM.Text)
+               End Sub)
+        Assert.Equal(2, File.ReadAllBytes(copy)(&H100))
+        Assert.Equal(3, File.ReadAllBytes(path)(&H100))
+    End Sub
+
+    <Fact>
     Public Sub DroppedRomLoadsAndReloadDropsEdits()
         Dim path As String = RomBuilder.MakeRom(ROMS.PacmanCollection)
         Dim f As frmMain = Ui.Main

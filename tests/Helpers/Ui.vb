@@ -90,7 +90,7 @@ Public Module Ui
                                                            If f IsNot Nothing AndAlso f.Visible AndAlso f.ToolStripcbLives.Items.Count > 0 Then
                                                                timer.Stop()
                                                                result = read(f)
-                                                               f.Close()
+                                                               If Not f.IsDisposed Then f.Close()
                                                            End If
                                                        End Sub
                                 timer.Start()
