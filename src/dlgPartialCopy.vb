@@ -18,7 +18,7 @@ Public Class dlgPartialCopy
         Dim fields() As TextBox = {txtFirst, txtLast, txtDest}
         Dim problem As String = ""
         For i As Integer = 0 To 2
-            If Not Integer.TryParse(fields(i).Text.Trim.Replace("$", ""), Globalization.NumberStyles.HexNumber, Nothing, address(i)) Then problem = "Each address must be a hex number."
+            If Not Integer.TryParse(fields(i).Text.Trim.Replace("$", ""), Globalization.NumberStyles.HexNumber, Nothing, address(i)) OrElse address(i) < 0 Then problem = "Each address must be a hex number."
         Next
         If Not My.Computer.FileSystem.FileExists(txtSource.Text) Then problem = "The source file could not be found."
         If problem = "" Then

@@ -70,7 +70,7 @@ Partial Public Class frmMain
                 valid = valid AndAlso Integer.TryParse(parts(i), Globalization.NumberStyles.HexNumber, Nothing, n(i))
             Next
             Dim problem As String = ""
-            If Not valid OrElse n(1) > 255 OrElse n(2) > 255 Then
+            If Not valid OrElse n.Min < 0 OrElse n(1) > 255 OrElse n(2) > 255 Then
                 problem = "cannot be read"
             ElseIf n(0) >= BIN.Length Then
                 problem = "is past the end of the ROM"

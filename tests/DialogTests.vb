@@ -66,7 +66,7 @@ Public Class DialogTests
         Assert.Equal(Enumerable.Range(16, 16).Select(Function(i) CByte(i)).ToArray, Globals.BIN.Skip(&H100).Take(16).ToArray)
         Ui.Run(Sub() Assert.Equal(f.getChrW(16), f.dgvText(0, &H10).Value))
         Dim before() As Byte = CType(Globals.BIN.Clone, Byte())
-        For Each bad As String() In {New String() {"30", "40", "0"}, New String() {"0", "F", "7FF8"}, New String() {"0", "xx", "0"}, New String() {"0", "", "0"}}
+        For Each bad As String() In {New String() {"30", "40", "0"}, New String() {"0", "F", "7FF8"}, New String() {"0", "xx", "0"}, New String() {"0", "", "0"}, New String() {"FFFFFFFF", "F", "0"}}
             Ui.Messages.Clear()
             PartialCopy(source, bad(0), bad(1), bad(2))
             Assert.Single(Ui.Messages)

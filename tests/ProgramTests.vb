@@ -75,7 +75,7 @@ Public Class ProgramTests
         drop()
         Assert.Equal(9, File.ReadAllBytes(rom)(&H100))
         Assert.Equal(&HFF, File.ReadAllBytes(rom)(&H5000))
-        For Each bad As String In {"0101 00 01" & vbLf & "0102 07 01", "0101 00 01" & vbLf & "8000 00 01", "0101 00 01" & vbLf & "01zz 00"}
+        For Each bad As String In {"0101 00 01" & vbLf & "0102 07 01", "0101 00 01" & vbLf & "8000 00 01", "0101 00 01" & vbLf & "01zz 00", "0101 00 01" & vbLf & "0102 00 FFFFFFFF"}
             File.WriteAllText(dif, bad)
             Ui.Messages.Clear()
             drop()
