@@ -177,7 +177,7 @@ Partial Public Class frmMain
     Private Sub frmMain_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop, dgvMaze.DragDrop, dgvSprite.DragDrop, dgvText.DragDrop, dgvTitle.DragDrop, MenuStrip1.DragDrop, TabControl1.DragDrop
 
         'Pick the first dropped file
-        Dim dragged As String = CType(e.Data.GetData("FileNameW"), String())(0)
+        Dim dragged As String = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
 
         ' Only the first dropped file is used and any others are ignored. An empty name skips
         ' loading.

@@ -78,7 +78,7 @@ Public Class LevelFileTests
         Dim lvl As String = Path.Combine(Path.GetTempPath, "pcs-tests", "short.lvl")
         File.WriteAllBytes(lvl, New Byte(100) {})
         Ui.Messages.Clear()
-        Ui.Run(Sub() Ui.Raise(f, "OnDragDrop", New DragEventArgs(New DataObject("FileNameW", New String() {lvl}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)))
+        Ui.Run(Sub() Ui.Raise(f, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {lvl}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)))
         Assert.Equal("The file is too short to hold a level.", Ui.Messages.Single)
         Assert.Equal(level1, Level(0))
     End Sub

@@ -70,7 +70,7 @@ Public Class ProgramTests
         Dim rom As String = RomBuilder.MakeRom(ROMS.Pacplus)
         Dim f As frmMain = RomTests.Load(rom)
         Dim dif As String = Path.ChangeExtension(rom, ".dif")
-        Dim drop = Sub() Ui.Run(Sub() Ui.Raise(f, "OnDragDrop", New DragEventArgs(New DataObject("FileNameW", New String() {dif}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)))
+        Dim drop = Sub() Ui.Run(Sub() Ui.Raise(f, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {dif}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)))
         File.WriteAllText(dif, "; lives and a sprite byte" & vbLf & "0100 03 09" & vbLf & vbLf & "$5000 " & Globals.BIN(&H5000).ToString("X2") & " FF" & vbLf)
         drop()
         Assert.Equal(9, File.ReadAllBytes(rom)(&H100))

@@ -107,7 +107,7 @@ Public Class RomTests
         Dim path As String = RomBuilder.MakeRom(ROMS.PacmanCollection)
         Dim f As frmMain = Ui.Main
         Ui.Run(Sub()
-                   Dim data As New DataObject("FileNameW", New String() {path})
+                   Dim data As New DataObject(DataFormats.FileDrop, New String() {path})
                    Ui.Raise(f, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
                    Assert.Equal(ROMS.PacmanCollection, Globals.ROMTYPE)
                    f.ToolStripcbLives.SelectedIndex = 0
