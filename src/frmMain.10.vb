@@ -120,7 +120,7 @@ Partial Public Class frmMain
     Public Sub SetupGraphicsTab()
         SetControlState(tabGraphics, True)
 
-        ConfigureDGV(dgvSprite, SPRITEHEIGHT, SPRITEWIDTH)
+        ConfigureDGV(dgvSprite, SPRITEHEIGHT, SPRITEWIDTH, 28)
         dgvSprite.ContextMenuStrip = Nothing
         dgvSprite.CellBorderStyle = DataGridViewCellBorderStyle.Single
         With dgvSprite
@@ -320,6 +320,8 @@ Partial Public Class frmMain
                 ' Both grids are redrawn because their cells keep bit codes, not colours.
                 RefreshSpriteColors()
                 RefreshTitleColors()
+                dgvSprite.Refresh()
+                dgvTitle.Refresh()
                 If lbl.BackColor.ToArgb = Color.Black.ToArgb Then foreC = Color.White
                 lbl.ForeColor = foreC
 
@@ -384,6 +386,7 @@ Partial Public Class frmMain
             Case Else
                 loadSprite1DReverse(T.StartLocation + (cbSprite.SelectedIndex * 16))
         End Select
+        dgvSprite.Refresh()
     End Sub
 
     Private Sub tbSprite_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbSprite.Scroll

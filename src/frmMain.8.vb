@@ -193,6 +193,7 @@ Partial Public Class frmMain
                 ' Storing the chosen hex back in Tag makes the next dialog open on this colour.
                 ToolStripButtonBarColor.Tag = .SelectedHex
                 RefreshBarColors(.dgv.CurrentCell.Style.BackColor)
+                dgvMaze.Refresh()
             End If
         End With
 
@@ -302,6 +303,7 @@ Partial Public Class frmMain
 
                 ' Dot cells are recoloured at once. The outer colour only repaints the grid.
                 RefreshDotColors(.dgv.CurrentCell.Style.BackColor)
+                dgvMaze.Refresh()
                 ToolStripButtonDotColor.ToolTipText = "Dot Color [$" & .SelectedHex & "]"
 
                 ToolStripButtonDotColor.Tag = .SelectedHex

@@ -71,22 +71,22 @@ Public Module funcLib
     End Sub
 
     ''' <summary>
-    ''' Gives a grid rows by columns of 18-pixel cells that can't be sorted or resized.
+    ''' Gives a grid rows by columns of cells (18 pixels unless given) that can't be sorted or resized.
     ''' </summary>
-    Public Sub ConfigureDGV(ByVal dgv As DataGridView, ByVal rows As Integer, ByVal cols As Integer)
+    Public Sub ConfigureDGV(ByVal dgv As DataGridView, ByVal rows As Integer, ByVal cols As Integer, Optional ByVal cell As Integer = 18)
         With dgv
             .Rows.Clear()
             .Columns.Clear()
-            .RowTemplate.Height = 18
+            .RowTemplate.Height = cell
             For c As Integer = 0 To cols - 1
                 .Columns.Add(c.ToString, c.ToString)
-                .Columns(c).Width = 18
+                .Columns(c).Width = cell
                 .Columns(c).SortMode = DataGridViewColumnSortMode.NotSortable
                 .Columns(c).Resizable = DataGridViewTriState.False
             Next
             If rows > 0 Then .Rows.Add(rows)
-            .Width = (cols * 18) + 2 + If(.RowHeadersVisible, .RowHeadersWidth, 0)
-            .Height = (rows * 18) + 2 + If(.ColumnHeadersVisible, .ColumnHeadersHeight, 0)
+            .Width = (cols * cell) + 2 + If(.RowHeadersVisible, .RowHeadersWidth, 0)
+            .Height = (rows * cell) + 2 + If(.ColumnHeadersVisible, .ColumnHeadersHeight, 0)
         End With
     End Sub
 

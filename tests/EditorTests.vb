@@ -206,6 +206,34 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub TheSpriteFillsItsGridAndRecolouredGridsRepaintAtOnce()
+        Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.tabGraphics)
+        ' The colours of a grid's cells as it last painted them, by grid.
+        Dim colours = Function(g As DataGridView) String.Join(",", From r As DataGridViewRow In g.Rows From c As DataGridViewCell In r.Cells Select c.Style.BackColor.ToArgb)
+        Dim shown As New Dictionary(Of String, String)
+        Dim record As PaintEventHandler = Sub(sender, e) shown(CType(sender, Control).Name) = colours(CType(sender, DataGridView))
+        Ui.Run(Sub()
+                   For Each headings As Boolean In {True, False}
+                       Assert.Equal(New Size(28, 28), f.dgvSprite.GetCellDisplayRectangle(7, 15, False).Size)
+                       f.ViewToolStripMenuItemHeadings.PerformClick()
+                   Next
+                   AddHandler f.dgvSprite.Paint, record
+                   AddHandler f.dgvMaze.Paint, record
+                   f.btnNext.PerformClick()
+                   Assert.Equal(colours(f.dgvSprite), shown("dgvSprite"))
+                   Ui.ChoosePaletteCell(4, 9)
+                   Ui.Raise(f.lblColor2, "OnClick", EventArgs.Empty)
+                   Assert.Equal(colours(f.dgvSprite), shown("dgvSprite"))
+                   f.TabControl1.SelectedTab = f.tabMaze
+                   Ui.ChoosePaletteCell(3, 5)
+                   f.ToolStripButtonBarColor.PerformClick()
+                   Assert.Equal(colours(f.dgvMaze), shown("dgvMaze"))
+                   RemoveHandler f.dgvSprite.Paint, record
+                   RemoveHandler f.dgvMaze.Paint, record
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TextFindNextEnterGotoAndTheClipboard()
         Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.TabText)
         Ui.Run(Sub()
