@@ -66,7 +66,7 @@ Partial Public Class frmMain
         Dim trow As Integer
         If hexAdd <> "" Then
             numAdd = HextoNum(hexAdd)
-            If IsNumeric(numAdd) And numAdd < BIN.Length() - 1 Then
+            If IsNumeric(numAdd) And numAdd <= BIN.Length() - 1 Then
                 tcol = HextoNum(hexAdd) \ 16
                 trow = HextoNum(hexAdd) Mod 16
 
@@ -267,6 +267,8 @@ Partial Public Class frmMain
     Private Sub undoTyping()
         Dim c As cCell
         Dim myNewColor As System.Drawing.Color
+        ' The current cell's editor ends first, or its text would be written back over the value set here.
+        dgvText.EndEdit()
         ' boolundoredo is True only while undoTyping or redoTyping rewrite a cell, which lets
         ' other code tell these edits apart from typing.
         boolundoredo = True
@@ -286,6 +288,8 @@ Partial Public Class frmMain
     Private Sub redoTyping()
         Dim c As cCell
         Dim myNewColor As System.Drawing.Color
+        ' The current cell's editor ends first, or its text would be written back over the value set here.
+        dgvText.EndEdit()
         boolundoredo = True
         c = CType(txtRedo.Item(txtRedo.Count), cCell)
         With c

@@ -133,10 +133,18 @@ Public Class EditorTests
         Dim f As frmMain = OnTab(ROMS.Pacplus, Function(g) g.TabText)
         Ui.Run(Sub()
                    f.dgvText.CurrentCell = f.dgvText(2, &H780)
-                   f.dgvText(2, &H780).Value = "Z"
+                   f.dgvText.BeginEdit(True)
+                   f.dgvText.EditingControl.Text = "Z"
+                   f.dgvText.EndEdit()
                    Assert.Equal(AscW("Z") - 3, CInt(Globals.BIN(&H7802)))
                    f.ToolStripMenuItemUndo.PerformClick()
                    Assert.Equal(AscW("c") - 3, CInt(Globals.BIN(&H7802)))
+                   ' On screen the grid (EditOnEnter) opens its editor on the cell Undo made current, and Redo
+                   ' lands under it; the user's next cell ends that edit.
+                   f.dgvText.BeginEdit(False)
+                   f.ToolStripMenuItemRedo.PerformClick()
+                   f.dgvText.CurrentCell = f.dgvText(0, 0)
+                   Assert.Equal(AscW("Z") - 3, CInt(Globals.BIN(&H7802)))
                    Assert.Equal(&H55, f.getAsciiCode("1"))
                    Assert.Equal("!", f.getChrW(&H78))
                    f.txtSearch.Text = "HIGH"
@@ -249,11 +257,11 @@ Public Class EditorTests
                    Ui.Raise(f.txtSearch, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
                    Assert.Equal(&H780B, at())
                    Ui.Dialogs.Enqueue(Sub(d)
-                                          d.Controls.OfType(Of TextBox).First.Text = "$7805"
+                                          d.Controls.OfType(Of TextBox).First.Text = "$7FFF"
                                           d.AcceptButton.PerformClick()
                                       End Sub)
                    f.GotoToolStripMenuItem.PerformClick()
-                   Assert.Equal(&H7805, at())
+                   Assert.Equal(&H7FFF, at())
                    SelectOnly(f.dgvText, New Point(0, &H780), New Point(1, &H780))
                    f.ToolStripMenuItemTextCopy.PerformClick()
                    SelectOnly(f.dgvText, New Point(4, &H781))
