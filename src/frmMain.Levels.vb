@@ -38,9 +38,15 @@ Partial Public Class frmMain
 
     Private Sub ExportTitleDataToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportTitleDataToolStripMenuItem.Click
         Dim sFilename As String
+        Dim start As Integer = CType(Tiles(1), Tile).StartLocation + _TITLESTART, count As Integer = _TITLELENGTH + 1
+        Select Case ROMTYPE
+            Case ROMList.JR
+                ' loadJrPacTitle's last step reads the three runs of TITLEROWWIDTH + 1 bytes that end at the start.
+                start -= 3 * (TITLEROWWIDTH + 1) - 1 : count += 3 * (TITLEROWWIDTH + 1) - 1
+        End Select
         With My.Computer.FileSystem
             sFilename = .GetFileInfo(FILENAME).FullName.Replace(.GetFileInfo(FILENAME).Extension, "_title.txt")
-            .WriteAllText(sFilename, exportBytes("Title Data", CType(Tiles(1), Tile).StartLocation + _TITLESTART, _TITLELENGTH + 1), False)
+            .WriteAllText(sFilename, exportBytes("Title Data", start, count), False)
         End With
         MessageBox.Show("Saved " & sFilename & " to disk", "Export Complete", MessageBoxButtons.OK, MessageBoxIcon.Information)
         OpenNotePad(sFilename)

@@ -231,7 +231,7 @@ Partial Public Class frmMain
         CURRENTLEVEL = ToolStripcbLevel.SelectedIndex + 1
         loadColors(CURRENTLEVEL, ToolStripButtonPlus.Checked)
         loadLevel()
-        If Not boolSupressNotify And FruitLocationsToolStripMenuItem.Checked Then
+        If FruitLocationsToolStripMenuItem.Checked Then
             ' ShowFruit keeps the mode before fruit mode, which is still the one to go back to.
             Dim mode As String = PREVMODE
             ShowFruit()

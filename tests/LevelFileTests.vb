@@ -31,6 +31,16 @@ Public Class LevelFileTests
         Dim title() As String = File.ReadAllLines(stem & "_title.txt")
         Assert.Equal(";Export Range: $5880 to $59B1", title(1))
         Assert.Equal(22, title.Length)
+        ' The Jr. title grid reads bytes on both sides of its start; the export holds all of them.
+        f = RomTests.Load(RomBuilder.MakeRom(ROMList.JR))
+        Dim read As New List(Of Integer)
+        Ui.Run(Sub()
+                   For Each row As DataGridViewRow In f.dgvTitle.Rows
+                       read.AddRange(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CInt(CType(c.Tag, cCell).Value)))
+                   Next
+                   f.ExportTitleDataToolStripMenuItem.PerformClick()
+               End Sub)
+        Assert.Equal(";Export Range: $" & read.Min.ToString("X4") & " to $" & read.Max.ToString("X4"), File.ReadAllLines(Path.ChangeExtension(Globals.FILENAME, Nothing) & "_title.txt")(1))
     End Sub
 
     <Fact>

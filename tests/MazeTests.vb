@@ -229,9 +229,12 @@ Public Class MazeTests
                    Assert.Equal("Fruit Mode (Maze Edit Disabled)", f.ToolStripStatusLabelMode.Text)
                    Assert.IsAssignableFrom(Of Image)(f.dgvMaze(0, RomBuilder.TunnelRow).Value)
                    Click(f, 0, 13)
-                   Click(f, 27, 15)
+                   ' Save checks every level's fruit; the markers stand after it and still move.
+                   f.SaveToolStripMenuItem.PerformClick()
                    Assert.IsAssignableFrom(Of Image)(f.dgvMaze(0, 13).Value)
                    Assert.Null(f.dgvMaze(0, RomBuilder.TunnelRow).Value)
+                   Click(f, 27, 15)
+                   Assert.IsAssignableFrom(Of Image)(f.dgvMaze(27, 15).Value)
                    f.FruitLocationsToolStripMenuItem.PerformClick()
                    f.SaveToolStripMenuItem.PerformClick()
                End Sub)
