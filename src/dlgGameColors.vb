@@ -27,7 +27,7 @@ Public Class dlgGameColors
 
     Private Sub Swatch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim lbl As Label = CType(sender, Label)
-        Dim pal As New Palette
+        Using pal As New Palette
         With pal
             .Text = "Select Sprite Color"
             .isDialog = True
@@ -35,6 +35,7 @@ Public Class dlgGameColors
             .initialRow = Int32.Parse(lbl.Tag(1), Globalization.NumberStyles.HexNumber)
             If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then SetSwatch(lbl, .SelectedHex)
         End With
+        End Using
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click

@@ -69,6 +69,7 @@ Partial Public Class frmMain
                 e.Graphics.DrawString(text, ftprint, b, e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + 4)
             End Using
         End If
+        ftprint.Dispose()
     End Sub
 
     Private Sub dgvTitle_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvTitle.CellPainting
@@ -78,7 +79,9 @@ Partial Public Class frmMain
         Dim backbrush As New SolidBrush(e.CellStyle.BackColor), penbrush As New Pen(backbrush)
         Try
             If dgv(e.ColumnIndex, e.RowIndex).Selected Then
-                e.Graphics.FillRectangle(New SolidBrush(dgvSprite.DefaultCellStyle.SelectionBackColor), e.CellBounds)
+                Using selbrush As New SolidBrush(dgvSprite.DefaultCellStyle.SelectionBackColor)
+                    e.Graphics.FillRectangle(selbrush, e.CellBounds)
+                End Using
                 DrawTop(e, penbrush)
                 DrawBottom(e, penbrush)
                 DrawLeft(e, penbrush)
@@ -191,7 +194,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SetLabelColor(ByVal lbl As Label)
-        Dim pal As New Palette
+        Using pal As New Palette
         With pal
             .Text = "Select Color"
             .isDialog = True
@@ -219,6 +222,7 @@ Partial Public Class frmMain
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub RefreshSpriteColors()
@@ -260,9 +264,8 @@ Partial Public Class frmMain
         Next
     End Sub
 
-    Private Sub lbl_BackColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMouseRight.BackColorChanged, lblMouseLeft.BackColorChanged, lblColor3.BackColorChanged, lblColor2.BackColorChanged, lblColor1.BackColorChanged, lblColor0.BackColorChanged
-        ' Copies colours to the matching title-tab label. Only a BackColor change triggers it, so
-        ' ForeColor has to be set first to be carried over.
+    Private Sub lbl_BackColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMouseRight.BackColorChanged, lblMouseLeft.BackColorChanged, lblColor3.BackColorChanged, lblColor2.BackColorChanged, lblColor1.BackColorChanged, lblColor0.BackColorChanged, lblMouseRight.ForeColorChanged, lblMouseLeft.ForeColorChanged, lblColor3.ForeColorChanged, lblColor2.ForeColorChanged, lblColor1.ForeColorChanged, lblColor0.ForeColorChanged
+        ' Copies colours to the matching title-tab label whenever either colour changes.
         Dim lbl As Label = sender, lblTitle As Label = Nothing
         Select Case lbl.Name
             Case lblMouseRight.Name : lblTitle = lblTitleMouseRight
@@ -545,10 +548,9 @@ Partial Public Class frmMain
         Dim bytes As Integer = 0, nrow As DataRow, g As String = "", c As Integer = 0
         Dim dtfile As New FileInfo(FILENAME)
         Dim rc As Long = dtfile.Length
-        ' The row count comes from the file length, not from BIN. Math.Round rounds halves to
-        ' even, so 40 bytes give 2.5, which becomes 2, and the result is rows 0-1. A 4096-byte
-        ' file gives rows 0-255.
-        Dim totalrows As Integer = Math.Round(rc / 16) - 1
+        ' The row count comes from the file length, not from BIN. A last part row counts as a
+        ' row, so 40 bytes give rows 0-2. A 4096-byte file gives rows 0-255.
+        Dim totalrows As Integer = Math.Ceiling(rc / 16) - 1
         Dim dt As New DataTable
         dt.Rows.Clear()
         If dt.Columns.Count < 16 Then

@@ -36,7 +36,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
-        FindTextLoc(0, txtSearch.Text.ToLower())
+        FindTextLoc(0, txtSearch.Text)
     End Sub
 
     Private Sub btnFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindNext.Click
@@ -606,11 +606,12 @@ Partial Public Class frmMain
     End Function
 
     Private Sub GetHeader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetHeaderToolStripMenuItem.Click
-        Dim BIN() As Byte = My.Computer.FileSystem.ReadAllBytes("C:\Users\fenretia.REDMOND\Desktop\paccol_pokey.a78")
+        Dim BIN() As Byte = My.Computer.FileSystem.ReadAllBytes(FILENAME)
         Dim str As String = ""
         For i As Integer = 0 To &H7F
             str += BIN(i).ToString + ","
         Next
+        Clipboard.SetText(str)
 
     End Sub
 End Class

@@ -159,7 +159,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ToolStripButtonBarColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabelBarColor.Click, ToolStripButtonBarColor.Click
-        Dim palette As New Palette
+        Using palette As New Palette
 
         With palette
             .Text = "Select Inner Color"
@@ -183,6 +183,10 @@ Partial Public Class frmMain
                             ' For PacMan, the Plus inner colour is at a fixed address, whatever
                             ' BARCOLORLOC and NUMMAZES are.
                             BIN(5741 + CURRENTLEVEL - 1) = ConvertHextoNum(.SelectedHex)
+                        Case Else
+                            ' The other types keep Plus inner colours in block 3 of NUMMAZES
+                            ' bytes, as the outer and dot Case Else keep Plus in blocks 4 and 5.
+                            BIN(BARCOLORLOC + (3 * NUMMAZES) + CURRENTLEVEL - 1) = ConvertHextoNum(.SelectedHex)
                     End Select
                 Else
                     ' CURRENTLEVEL is 1-based, so level 1 writes the first byte of the table.
@@ -196,11 +200,12 @@ Partial Public Class frmMain
                 dgvMaze.Refresh()
             End If
         End With
+        End Using
 
     End Sub
 
     Private Sub ToolStripButtonOutColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabelOutColor.Click, ToolStripButtonOutColor.Click
-        Dim palette As New Palette
+        Using palette As New Palette
         Dim offset As Integer = 1
 
         If ToolStripButtonPlus.Checked Then
@@ -256,12 +261,13 @@ Partial Public Class frmMain
 
             End If
         End With
+        End Using
 
 
     End Sub
 
     Private Sub ToolStripButtonDotColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabelDotColor.Click, ToolStripButtonDotColor.Click
-        Dim palette As New Palette
+        Using palette As New Palette
         Dim offset As Integer = 2
         If ToolStripButtonPlus.Checked Then
             offset = 5
@@ -309,6 +315,7 @@ Partial Public Class frmMain
                 ToolStripButtonDotColor.Tag = .SelectedHex
             End If
         End With
+        End Using
 
     End Sub
 

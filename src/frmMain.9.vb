@@ -120,21 +120,24 @@ Partial Public Class frmMain
                                       e.RowBounds.Location.Y + 4)
             End Using
         End If
+        fonnt.Dispose()
     End Sub
 
     Private Sub dgvSprite_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvSprite.CellPainting
         Dim dgv As DataGridView = CType(sender, DataGridView)
         Dim r As Rectangle = e.CellBounds
         Dim r2 As New Rectangle(r.X, e.CellBounds.Y, e.CellBounds.Width, e.CellBounds.Height)
-        Dim cellBrush As New SolidBrush(e.CellStyle.BackColor)
-        Dim cellPen As New Pen(cellBrush)
-
         ' Header cells are left to default painting. All other cells are drawn here, and e.Handled
         ' stops the grid from painting over them.
         If e.RowIndex = -1 Or e.ColumnIndex = -1 Then Return
+        Dim cellBrush As New SolidBrush(e.CellStyle.BackColor)
+        Dim cellPen As New Pen(cellBrush)
+
         Using brushResource As IDisposable = cellBrush, penResource As IDisposable = cellPen
             If dgv.Item(e.ColumnIndex, e.RowIndex).Selected = True Then
-                e.Graphics.FillRectangle(New SolidBrush(dgvSprite.DefaultCellStyle.SelectionBackColor), e.CellBounds)
+                Using selBrush As New SolidBrush(dgvSprite.DefaultCellStyle.SelectionBackColor)
+                    e.Graphics.FillRectangle(selBrush, e.CellBounds)
+                End Using
                 ' Selected cells get the selection colour, and the edge helpers receive a pen in
                 ' the cell's own back colour.
                 DrawTop(e, cellPen) : DrawBottom(e, cellPen) : DrawLeft(e, cellPen) : Drawright(e, cellPen)

@@ -202,8 +202,6 @@ Partial Public Class frmMain
             Case SupportedROM.DigDug, SupportedROM.Galaxian
                 If kind > 0 Then Return (16 * kind) + level - 1
         End Select
-        ' The inside colour has no Plus byte for the other types.
-        If kind = 0 Then Return BARCOLORLOC + level - 1
         Return BARCOLORLOC + (offset * NUMMAZES) + level - 1
     End Function
 

@@ -147,9 +147,9 @@ Public Class EditorTests
                    Assert.Equal(AscW("Z") - 3, CInt(Globals.BIN(&H7802)))
                    Assert.Equal(&H55, f.getAsciiCode("1"))
                    Assert.Equal("!", f.getChrW(&H78))
-                   f.txtSearch.Text = "HIGH"
+                   f.txtSearch.Text = "paZ"
                    f.btnFind.PerformClick()
-                   Assert.Equal(New Point(11, &H780), New Point(f.dgvText.CurrentCell.ColumnIndex, f.dgvText.CurrentCell.RowIndex))
+                   Assert.Equal(New Point(0, &H780), New Point(f.dgvText.CurrentCell.ColumnIndex, f.dgvText.CurrentCell.RowIndex))
                    Ui.Messages.Clear()
                    f.txtSearch.Text = "QQQX"
                    f.btnFind.PerformClick()

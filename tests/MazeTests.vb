@@ -217,6 +217,17 @@ Public Class MazeTests
                    f.ToolStripcbLevel.SelectedIndex = 1
                    Assert.Equal("14", f.ToolStripButtonOutColor.Tag)
                End Sub)
+        f = Start(SupportedROM.PacNGuide, "Select Mode", False)
+        Ui.Run(Sub()
+                   f.ToolStripButtonPlus.PerformClick()
+                   Ui.ChoosePaletteCell(9, 4)
+                   f.ToolStripButtonBarColor.PerformClick()
+                   Assert.Equal(&H94, Globals.BIN(&H140 + 3 * 4))
+                   f.ToolStripcbLevel.SelectedIndex = 1
+                   f.ToolStripcbLevel.SelectedIndex = 0
+                   Assert.Equal("94", f.ToolStripButtonBarColor.Tag)
+                   f.ToolStripButtonPlus.PerformClick()
+               End Sub)
     End Sub
 
     <Fact>

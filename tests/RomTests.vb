@@ -52,6 +52,8 @@ Public Class RomTests
                    Assert.Equal(32768, Globals.BIN.Length)
                    Assert.Equal(68, f.dgvTitle.ColumnCount)
                    f.SaveToolStripMenuItem.PerformClick()
+                   f.GetHeaderToolStripMenuItem.PerformClick()
+                   Assert.Equal(String.Join(",", header) & ",", Clipboard.GetText())
                End Sub)
         Assert.Equal(header, File.ReadAllBytes(a78).Take(128).ToArray)
 
