@@ -171,7 +171,7 @@ Public Module Globals
         BARCOLORLOC = &H140
         Select Case romType
             Case SupportedROM.PacMan
-                ' Its fixed colour tables (frmMain.8.vb) leave room for three levels.
+                ' Its fixed colour tables (frmMain.Toolbar.vb) leave room for three levels.
                 NUMMAZES = 3
             Case ROMList.JR
                 ' loadJrPacTitle: 17 bytes a row make 68 columns, six passes 256 bytes apart 18 rows.

@@ -181,7 +181,7 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' The colour bytes that the colour buttons of frmMain.8.vb write: kind 0 inside, 1 outer,
+    ''' The colour bytes that the colour buttons of frmMain.Toolbar.vb write: kind 0 inside, 1 outer,
     ''' 2 dot.
     ''' </summary>
     Private Function colorLoc(ByVal kind As Integer, ByVal level As Integer, ByVal plus As Boolean) As Integer
