@@ -609,23 +609,23 @@ Partial Public Class frmMain
     ''' cap, the oldest entry is removed; a Collection is 1-based, so that entry is at index 1.
     ''' </summary>
     Public Sub addUndoAction(Optional ByVal row As Integer = 0, Optional ByVal col As Integer = 0)
-        Dim currenttab As String = TabControl1.SelectedTab.Name.ToString
+        Dim currenttab As String = TabControl1.SelectedTab.Name
         Dim clearselectcolor As System.Drawing.Color
 
         Select Case currenttab
-            Case tabMaze.Name.ToString
+            Case tabMaze.Name
                 acsUndo.Add(createSnapShot(dgvMaze))
                 If acsUndo.Count > 100 Then
                     acsUndo.Remove(1)
                 End If
                 mazeundobutstate = True
-            Case tabGraphics.Name.ToString
+            Case tabGraphics.Name
                 gfxUndo.Add(createSnapShot(dgvSprite))
                 If gfxUndo.Count > 100 Then
                     gfxUndo.Remove(1)
                 End If
                 gfxundobutstate = True
-            Case TabText.Name.ToString
+            Case TabText.Name
                 ' The text tab records only the one character being changed, not a snapshot of the
                 ' grid. Its index is row * 16 + col, with 16 characters per row: row 2, column 5
                 ' gives 37.
@@ -634,7 +634,7 @@ Partial Public Class frmMain
                     txtUndo.Remove(1)
                 End If
                 txtundobutstate = True
-            Case TabTitle.Name.ToString
+            Case TabTitle.Name
                 titleUndo.Add(createSnapShot(dgvTitle))
                 If titleUndo.Count > 100 Then
                     titleUndo.Remove(1)

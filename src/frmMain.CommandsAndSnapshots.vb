@@ -9,7 +9,7 @@ Partial Public Class frmMain
         Dim iNewLine As Integer = 0
         For Each t In Tiles
             ' Addresses are padded to four hex digits, so 1008 is written as $03F0.
-            sExport = sExport & ";Export Range: $" & t.StartLocation.ToString("X").PadLeft(4, "0"c) & " to $" & t.EndLocation.ToString("X").ToString.PadLeft(4, "0"c) & vbCrLf & "         .byte     "
+            sExport = sExport & ";Export Range: $" & t.StartLocation.ToString("X").PadLeft(4, "0"c) & " to $" & t.EndLocation.ToString("X").PadLeft(4, "0"c) & vbCrLf & "         .byte     "
             ' The range runs 15 bytes past EndLocation, so each tile exports EndLocation -
             ' StartLocation + 16 bytes.
             For i = t.StartLocation To t.EndLocation + 15
@@ -82,8 +82,8 @@ Partial Public Class frmMain
         If ROMTYPE = 2 Or ROMTYPE = 1 Then
             iMazeHeight = iMazeHeight - 1
         End If
-        Select Case TabControl1.SelectedTab.Name.ToString
-            Case tabMaze.Name.ToString
+        Select Case TabControl1.SelectedTab.Name
+            Case tabMaze.Name
                 ' With headings hidden, the size is set to the bordered layout at 18 px per cell
                 ' plus 4. For 28 columns that is 28 * 18 + 4 = 508.
                 If Not dgvMaze.RowHeadersVisible Then
@@ -96,13 +96,13 @@ Partial Public Class frmMain
                     dgvMaze.CellBorderStyle = DataGridViewCellBorderStyle.Single
                 End If
 
-            Case tabGraphics.Name.ToString
+            Case tabGraphics.Name
                 If dgvSprite.CellBorderStyle = DataGridViewCellBorderStyle.Single Then
                     dgvSprite.CellBorderStyle = DataGridViewCellBorderStyle.None
                 Else
                     dgvSprite.CellBorderStyle = DataGridViewCellBorderStyle.Single
                 End If
-            Case TabTitle.Name.ToString
+            Case TabTitle.Name
                 If dgvTitle.CellBorderStyle = DataGridViewCellBorderStyle.Single Then
                     dgvTitle.CellBorderStyle = DataGridViewCellBorderStyle.None
                 Else
@@ -122,8 +122,8 @@ Partial Public Class frmMain
         If ROMTYPE = 2 Or ROMTYPE = 1 Or ROMTYPE = 6 Or ROMTYPE = 7 Then
             iMazeHeight = iMazeHeight - 1
         End If
-        Select Case TabControl1.SelectedTab.Name.ToString
-            Case tabMaze.Name.ToString
+        Select Case TabControl1.SelectedTab.Name
+            Case tabMaze.Name
                 With dgvMaze
                     If .RowHeadersVisible Then
                         .RowHeadersVisible = False
@@ -146,7 +146,7 @@ Partial Public Class frmMain
                         .ColumnHeadersVisible = True
                     End If
                 End With
-            Case tabGraphics.Name.ToString
+            Case tabGraphics.Name
                 With dgvSprite
                     If .RowHeadersVisible Then
                         .RowHeadersVisible = False
@@ -161,7 +161,7 @@ Partial Public Class frmMain
                         .ColumnHeadersVisible = True
                     End If
                 End With
-            Case TabTitle.Name.ToString
+            Case TabTitle.Name
                 With dgvTitle
                     If .RowHeadersVisible Then
                         .RowHeadersVisible = False
@@ -307,8 +307,8 @@ Partial Public Class frmMain
     Public Function createSnapShot(ByVal dgv As DataGridView) As Collection
         Dim clip As New Collection
         Dim prevCell As cCell = Nothing
-        Select Case dgv.Name.ToString
-            Case dgvMaze.Name.ToString
+        Select Case dgv.Name
+            Case dgvMaze.Name
                 For y As Integer = 0 To MAZEHEIGHT
                     For x As Integer = 0 To MAZEWIDTH
                         With dgv(x, y)
@@ -324,7 +324,7 @@ Partial Public Class frmMain
                 ' Inserted before index 1, so the cells that follow keep their order.
                 ' applySnapShot removes this key before it reads cells by index.
                 clip.Add(ToolStripcbLevel.Text, "level", 1)
-            Case dgvSprite.Name.ToString
+            Case dgvSprite.Name
                 For row As Integer = 0 To dgv.RowCount - 1
                     For col As Integer = 0 To dgv.ColumnCount - 1
                         With dgv.Item(col, row)
@@ -344,7 +344,7 @@ Partial Public Class frmMain
             ' The title grid keeps its data in a cCell stored in each cell's Tag. Cells with no
             ' Tag are recorded with a Nothing tag so the offsets stay continuous. applySnapShot
             ' skips those cells but still advances past them.
-            Case dgvTitle.Name.ToString
+            Case dgvTitle.Name
                 Dim tempCell As cCell
                 For row As Integer = 0 To dgv.RowCount - 1
                     For col As Integer = 0 To dgv.ColumnCount - 1
@@ -464,8 +464,8 @@ Partial Public Class frmMain
         Dim skeytag As String
         Dim skeyb, skeys As String
         Dim tempCell As cCell
-        Select Case dgv.Name.ToString
-            Case dgvMaze.Name.ToString
+        Select Case dgv.Name
+            Case dgvMaze.Name
                 skeytag = CType(clip("level"), String)
                 clip.Remove("level")
                 If clip.Count > 0 Then
@@ -479,7 +479,7 @@ Partial Public Class frmMain
                         End If
                     Next
                 End If
-            Case dgvSprite.Name.ToString
+            Case dgvSprite.Name
                 skeyb = CType(clip("bank"), String)
                 clip.Remove("bank")
                 skeys = CType(clip("sprite"), String)
@@ -506,7 +506,7 @@ Partial Public Class frmMain
                         End If
                     Next
                 End If
-            Case dgvTitle.Name.ToString
+            Case dgvTitle.Name
                 If clip.Count > 0 Then
                     For i = 1 To clip.Count
                         tempCell = CType(clip(i), cCell)

@@ -87,7 +87,7 @@ Partial Public Class frmMain
         SetEmulatorMenus()
 
         ToolStripButtonPlus.Image = ImageList1.Images("NormalGhost")
-        lblInstructions.Text = CType(_INSTRUCTIONS, String)
+        lblInstructions.Text = _INSTRUCTIONS
 
         If frmSplashScreen.Visible = True Then
             ' Any error while closing the splash is ignored so loading still finishes.
@@ -120,8 +120,8 @@ Partial Public Class frmMain
                 RunToolStripMenuItem.Image = ImageList1.Images("Run")
                 ToolStripButtonEmulate.Image = ImageList1.Images("Run")
             Else
-                RunToolStripMenuItem.Image = CType(EmulatorIcon, Image)
-                ToolStripButtonEmulate.Image = CType(EmulatorIcon, Image)
+                RunToolStripMenuItem.Image = EmulatorIcon
+                ToolStripButtonEmulate.Image = EmulatorIcon
             End If
 
         Else
@@ -146,8 +146,8 @@ Partial Public Class frmMain
                 ToolStripMenuItemHOM.Image = ImageList1.Images("Notepad")
                 ToolStripButtonEditor.Image = ImageList1.Images("Notepad")
             Else
-                ToolStripMenuItemHOM.Image = CType(EditorIcon, Image)
-                ToolStripButtonEditor.Image = CType(EditorIcon, Image)
+                ToolStripMenuItemHOM.Image = EditorIcon
+                ToolStripButtonEditor.Image = EditorIcon
             End If
 
             ' The name is lower-cased before comparing, so any casing gets the fixed caption.
@@ -193,7 +193,7 @@ Partial Public Class frmMain
                 ' Whether the answer is Yes or No, control falls through to LoadROM afterwards.
                 If MessageBox.Show("Applying a difference file is irreversable.  Are you sure you want to continue?", "Apply Hack-o-Matic 3 Difference File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     'Apply the difference file
-                    ApplyDiff(CType(dragged, String))
+                    ApplyDiff(dragged)
 
                     'Save to disk.
                     SaveToDisk(FILENAME, False)
@@ -205,20 +205,20 @@ Partial Public Class frmMain
                 ' Called before the import, so it acts on the level as it stood.
                 UndoPasteEntireLevel()
 
-                importDatafromBin(File.ReadAllBytes(CType(dragged, String)))
+                importDatafromBin(File.ReadAllBytes(dragged))
 
                 ' Jumps past LoadROM, which would otherwise run after the import.
                 GoTo skiploadlabel
 
             Case ".bin"
-                FILENAME = CType(dragged, String)
+                FILENAME = dragged
 
             Case ".a78"
-                FILENAME = CType(dragged, String)
+                FILENAME = dragged
 
             Case Else
                 ' Exits before e.Effect is set.
-                MessageBox.Show(CType(dragged, String) & " is not a valid recognized Pac-man binary", "Invalid input file", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(dragged & " is not a valid recognized Pac-man binary", "Invalid input file", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
         End Select
 
@@ -249,7 +249,7 @@ skiploadlabel:
     Private Sub TabControl1_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles TabControl1.Selecting
         ' Selecting fires before the tab changes, and Refresh paints "Loading" at once. It shows
         ' only on the first visit, because SelectedIndexChanged then sets boolTextEditorLoaded.
-        If boolTextEditorLoaded = False And e.TabPage.Name.ToString = TabText.Name.ToString Then
+        If boolTextEditorLoaded = False And e.TabPage.Name = TabText.Name Then
             ToolStripStatusLabelResult.Text = "Loading"
             Refresh()
         End If

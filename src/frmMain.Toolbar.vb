@@ -341,7 +341,7 @@ Partial Public Class frmMain
     ''' Maps a palette label to its 2-bit pixel code. Any other label gives "00".
     ''' </summary>
     Private Function getbitCodefromLabel(ByVal lbl As Label) As String
-        Select Case lbl.Name.ToString
+        Select Case lbl.Name
             Case "lblColor0"
                 Return "00"
             Case "lblColor1"
