@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 6: the Maze Order, Set Sprite Colors and Partial File Copy dialogs.
+''' The Maze Order, Set Sprite Colors and Partial File Copy dialogs.
 ''' </summary>
 Public Class DialogTests
 

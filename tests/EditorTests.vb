@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 8: the Graphics, Title and Text tabs on a ROM the program loaded.
+''' The Graphics, Title and Text tabs on a ROM the program loaded.
 ''' </summary>
 Public Class EditorTests
 

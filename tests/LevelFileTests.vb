@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 5: generated code, level files, whole-level copy and paste, and the snapshot.
+''' Generated code, level files, whole-level copy and paste, and the snapshot.
 ''' </summary>
 Public Class LevelFileTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 4: the maze tab - levels, walls, dots, colours, fruit and undo, each checked in BIN.
+''' The maze tab - levels, walls, dots, colours, fruit and undo, each checked in BIN.
 ''' </summary>
 Public Class MazeTests
 

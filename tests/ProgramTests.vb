@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 7: the emulator, the editor, the browser and notepad (their stand-ins in stubs/),
+''' The emulator, the editor, the browser and notepad (their stand-ins in stubs/),
 ''' difference files and the fast hack.
 ''' </summary>
 Public Class ProgramTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 3: opening, recognising, loading, saving ROMs and the lives.
+''' Opening, recognising, loading, saving ROMs and the lives.
 ''' </summary>
 Public Class RomTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 2: the program's start.
+''' The program's start.
 ''' </summary>
 Public Class StartTests
 
