@@ -86,7 +86,7 @@ Public Module Globals
     Public HOM As String = ""
     Public SHIFTKEY, CTRLKEY, ALTKEY As Boolean
     Public MOUSELEFT, MOUSERIGHT, MOUSEMIDDLE As Boolean
-    Public acsUndo As New Collection, acsRedo As New Collection
+    Public mazeUndo As New Collection, mazeRedo As New Collection
     Public gfxUndo As New Collection, gfxRedo As New Collection
     Public txtUndo As New Collection, txtRedo As New Collection
     Public titleUndo As New Collection, titleRedo As New Collection

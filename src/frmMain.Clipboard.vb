@@ -614,9 +614,9 @@ Partial Public Class frmMain
 
         Select Case currenttab
             Case tabMaze.Name
-                acsUndo.Add(createSnapShot(dgvMaze))
-                If acsUndo.Count > 100 Then
-                    acsUndo.Remove(1)
+                mazeUndo.Add(createSnapShot(dgvMaze))
+                If mazeUndo.Count > 100 Then
+                    mazeUndo.Remove(1)
                 End If
                 mazeundobutstate = True
             Case tabGraphics.Name

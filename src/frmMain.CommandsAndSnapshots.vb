@@ -382,7 +382,7 @@ Partial Public Class frmMain
         Dim colorKey As String
         Dim prevCell As cCell = Nothing
         Dim curLoc As Integer
-        Dim hexS As String
+        Dim bits As String
 
         ' Tiles is indexed from 1 while bank numbers start at 0, so bank b is Tiles(b + 1).
         Dim curTile As Tile = Tiles(b + 1)
@@ -394,11 +394,11 @@ Partial Public Class frmMain
                 ' 15 * 256. For s = 3, rows run from offset 6 + 3840 down to offset 6.
                 curLoc = curTile.StartLocation + (s * 2)
                 For y As Integer = curLoc + (15 * 256) To curLoc Step -256
-                    hexS = ConvertNumbertoBinary(BIN(y)) & ConvertNumbertoBinary(BIN(y + 1))
+                    bits = ConvertNumbertoBinary(BIN(y)) & ConvertNumbertoBinary(BIN(y + 1))
                     ' Each pair of binary digits picks one of the four palette labels, so the
                     ' colour shown follows the current label colours.
-                    For i As Integer = 0 To hexS.Length - 1 Step 2
-                        colorKey = hexS.Substring(i, 2)
+                    For i As Integer = 0 To bits.Length - 1 Step 2
+                        colorKey = bits.Substring(i, 2)
                         Select Case colorKey
                             Case "00"
                                 c = lblColor0.BackColor
@@ -423,9 +423,9 @@ Partial Public Class frmMain
                 ' s = 3, rows start at offsets 48, 50, up to 78.
                 curLoc = curTile.StartLocation + (s * 16)
                 For y As Integer = curLoc To curLoc + (15 * 2) Step 2
-                    hexS = ConvertNumbertoBinary(BIN(y)) & ConvertNumbertoBinary(BIN(y + 1))
-                    For i As Integer = 0 To hexS.Length - 1 Step 2
-                        colorKey = hexS.Substring(i, 2)
+                    bits = ConvertNumbertoBinary(BIN(y)) & ConvertNumbertoBinary(BIN(y + 1))
+                    For i As Integer = 0 To bits.Length - 1 Step 2
+                        colorKey = bits.Substring(i, 2)
                         Select Case colorKey
                             Case "00"
                                 c = lblColor0.BackColor

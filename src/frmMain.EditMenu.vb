@@ -5,24 +5,24 @@ Partial Public Class frmMain
 
 #Region "Form Events"
     Public Sub deleteCells()
-        Dim tCell As DataGridViewCell
-        Dim gCell As DataGridViewCell
+        Dim mazeCell As DataGridViewCell
+        Dim spriteCell As DataGridViewCell
         Dim txtCell As DataGridViewCell
-        Dim tContainer As DataGridViewCell
+        Dim titleCell As DataGridViewCell
         Dim tCustomCell As cCell
-        Dim message As String = TabControl1.SelectedTab.Text
+        Dim currenttab As String = TabControl1.SelectedTab.Text
         Dim myNewColor As Color
-        Select Case message
+        Select Case currenttab
             Case tabMaze.Text
                 addUndoAction(0, 0)
-                For Each tCell In dgvMaze.SelectedCells
-                    clearCell(tCell)
+                For Each mazeCell In dgvMaze.SelectedCells
+                    clearCell(mazeCell)
                 Next
 
             Case tabGraphics.Text
                 addUndoAction(0, 0)
-                For Each gCell In dgvSprite.SelectedCells
-                    With gCell
+                For Each spriteCell In dgvSprite.SelectedCells
+                    With spriteCell
                         .Selected = False
                         ' The background becomes colour 0 and the tag "00" to match, and setPixel
                         ' writes the whole row back.
@@ -41,15 +41,15 @@ Partial Public Class frmMain
 
             Case TabTitle.Text
                 addUndoAction(0, 0)
-                For Each tContainer In dgvTitle.SelectedCells
-                    With tContainer
+                For Each titleCell In dgvTitle.SelectedCells
+                    With titleCell
                         If Not .Tag Is Nothing Then
                             tCustomCell = CType(.Tag, cCell)
                             ' Title cells without a Tag are skipped. The replacement keeps
                             ' position and value but takes tag "00" and a default Color.
                             .Tag = New cCell(tCustomCell.ColumnIndex, tCustomCell.RowIndex, tCustomCell.Value, myNewColor, "00")
                             .Style.BackColor = lblColor0.BackColor
-                            setTitlePixel(dgvTitle, tContainer, ROMTYPE)
+                            setTitlePixel(dgvTitle, titleCell, ROMTYPE)
                         End If
                     End With
                 Next
@@ -340,24 +340,24 @@ Partial Public Class frmMain
     End Sub
     Private Sub undoAction(ByVal dgv As DataGridView)
         Dim tempcol, temprow As Integer
-        Dim clip, snapShot2 As Microsoft.VisualBasic.Collection
+        Dim undo, redo As Microsoft.VisualBasic.Collection
         Dim myByte() As Byte
-        Dim myNumvar, i As Integer
+        Dim levelIndex, i As Integer
         If dgv Is dgvMaze Then
-            snapShot2 = acsRedo
-            clip = acsUndo
+            redo = mazeRedo
+            undo = mazeUndo
         Else
-            snapShot2 = gfxRedo
-            clip = gfxUndo
+            redo = gfxRedo
+            undo = gfxUndo
         End If
         ' Entries on these stacks come in two kinds: a Collection snapshot keyed with
         ' "bank"/"Sprite" or "level", or a Byte() whose first byte is a level index. The
         ' Collection is 1-based, so Item(Count) is the newest entry, and an empty stack throws
         ' here.
-        Select Case TypeName(clip.Item(clip.Count))
+        Select Case TypeName(undo.Item(undo.Count))
             Case "Collection"
                 Dim restore As Microsoft.VisualBasic.Collection
-                restore = CType(clip.Item(clip.Count), Microsoft.VisualBasic.Collection)
+                restore = CType(undo.Item(undo.Count), Microsoft.VisualBasic.Collection)
                 ' The stored bank, sprite or level is selected before the current state is
                 ' snapshotted, so the redo entry holds the same sprite or level that is about to
                 ' be overwritten.
@@ -374,47 +374,45 @@ Partial Public Class frmMain
                 End If
                 ' The current state goes onto the opposite stack before restoring, so the step can
                 ' be reversed.
-                snapShot2.Add(createSnapShot(dgv))
-                Dim mydgv As DataGridView = dgv
-                tempcol = mydgv.CurrentCell.ColumnIndex
-                temprow = mydgv.CurrentCell.RowIndex
+                redo.Add(createSnapShot(dgv))
+                tempcol = dgv.CurrentCell.ColumnIndex
+                temprow = dgv.CurrentCell.RowIndex
                 ' The cursor position is saved and put back around applySnapShot, so restoring
                 ' does not move the user's current cell.
-                mydgv.CurrentCell = dgv(0, 0)
+                dgv.CurrentCell = dgv(0, 0)
                 applySnapShot(restore, dgv)
-                mydgv.CurrentCell = mydgv(tempcol, temprow)
-                mydgv = Nothing
-                clip.Remove(clip.Count)
+                dgv.CurrentCell = dgv(tempcol, temprow)
+                undo.Remove(undo.Count)
             Case "Byte()"
-                myByte = CType(clip.Item(clip.Count), Byte())
+                myByte = CType(undo.Item(undo.Count), Byte())
                 ' Unlike the snapshot branch, the first byte is used directly as the 0-based combo
                 ' index.
-                myNumvar = CInt(myByte(0))
-                If myNumvar <> ToolStripcbLevel.SelectedIndex Then
-                    ToolStripcbLevel.SelectedIndex = myNumvar
+                levelIndex = CInt(myByte(0))
+                If levelIndex <> ToolStripcbLevel.SelectedIndex Then
+                    ToolStripcbLevel.SelectedIndex = levelIndex
                 End If
-                snapShot2.Add(getLevelBin(CURRENTLEVEL - 1))
+                redo.Add(getLevelBin(CURRENTLEVEL - 1))
                 importDatafromBin(myByte)
-                clip.Remove(clip.Count)
+                undo.Remove(undo.Count)
         End Select
-        updateUndoRedoMenus(clip, snapShot2)
+        updateUndoRedoMenus(undo, redo)
     End Sub
     Private Sub redoAction(ByVal dgv As DataGridView)
         Dim tempcol, temprow As Integer
-        Dim clip, snapShot2 As Microsoft.VisualBasic.Collection
+        Dim undo, redo As Microsoft.VisualBasic.Collection
         Dim myByte() As Byte
-        Dim myNumvar, i As Integer
+        Dim levelIndex, i As Integer
         If dgv Is dgvMaze Then
-            snapShot2 = acsRedo
-            clip = acsUndo
+            redo = mazeRedo
+            undo = mazeUndo
         Else
-            snapShot2 = gfxRedo
-            clip = gfxUndo
+            redo = gfxRedo
+            undo = gfxUndo
         End If
-        Select Case TypeName(snapShot2.Item(snapShot2.Count))
+        Select Case TypeName(redo.Item(redo.Count))
             Case "Collection"
                 Dim restore As Microsoft.VisualBasic.Collection
-                restore = CType(snapShot2.Item(snapShot2.Count), Microsoft.VisualBasic.Collection)
+                restore = CType(redo.Item(redo.Count), Microsoft.VisualBasic.Collection)
                 If dgv Is dgvSprite Then
                     i = CInt(restore.Item("bank"))
                     cbBank.SelectedIndex = i
@@ -426,26 +424,24 @@ Partial Public Class frmMain
                     i = CInt(restore.Item("level"))
                     ToolStripcbLevel.SelectedIndex = i - 1
                 End If
-                clip.Add(createSnapShot(dgv))
-                Dim mydgv As DataGridView = dgv
-                tempcol = mydgv.CurrentCell.ColumnIndex
-                temprow = mydgv.CurrentCell.RowIndex
-                mydgv.CurrentCell = dgv(0, 0)
+                undo.Add(createSnapShot(dgv))
+                tempcol = dgv.CurrentCell.ColumnIndex
+                temprow = dgv.CurrentCell.RowIndex
+                dgv.CurrentCell = dgv(0, 0)
                 applySnapShot(restore, dgv)
-                mydgv.CurrentCell = mydgv(tempcol, temprow)
-                mydgv = Nothing
-                snapShot2.Remove(snapShot2.Count)
+                dgv.CurrentCell = dgv(tempcol, temprow)
+                redo.Remove(redo.Count)
             Case "Byte()"
-                myByte = CType(snapShot2.Item(snapShot2.Count), Byte())
-                myNumvar = CInt(myByte(0))
-                If myNumvar <> ToolStripcbLevel.SelectedIndex Then
-                    ToolStripcbLevel.SelectedIndex = myNumvar
+                myByte = CType(redo.Item(redo.Count), Byte())
+                levelIndex = CInt(myByte(0))
+                If levelIndex <> ToolStripcbLevel.SelectedIndex Then
+                    ToolStripcbLevel.SelectedIndex = levelIndex
                 End If
-                clip.Add(getLevelBin(CURRENTLEVEL - 1))
+                undo.Add(getLevelBin(CURRENTLEVEL - 1))
                 importDatafromBin(myByte)
-                snapShot2.Remove(snapShot2.Count)
+                redo.Remove(redo.Count)
         End Select
-        updateUndoRedoMenus(clip, snapShot2)
+        updateUndoRedoMenus(undo, redo)
     End Sub
     Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click, ToolStripMenuItemPaste.Click, ToolStripMenuItemTextPaste.Click
         Select Case TabControl1.SelectedTab.Text

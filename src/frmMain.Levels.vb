@@ -99,8 +99,8 @@ Partial Public Class frmMain
     ''' import of a whole level.
     ''' </summary>
     Public Sub UndoPasteEntireLevel()
-        acsUndo.Add(getLevelBin(CURRENTLEVEL - 1))
-        If acsUndo.Count > 100 Then acsUndo.Remove(1)
+        mazeUndo.Add(getLevelBin(CURRENTLEVEL - 1))
+        If mazeUndo.Count > 100 Then mazeUndo.Remove(1)
         mazeundobutstate = True
         ToolStripMenuItemUndo.Enabled = True
     End Sub

@@ -31,7 +31,7 @@ Partial Public Class frmMain
         romFileLoaded = FILENAME
         SetupRom(ROMTYPE)
 
-        For Each stack As Collection In New Collection() {acsUndo, acsRedo, gfxUndo, gfxRedo, txtUndo, txtRedo, titleUndo, titleRedo}
+        For Each stack As Collection In New Collection() {mazeUndo, mazeRedo, gfxUndo, gfxRedo, txtUndo, txtRedo, titleUndo, titleRedo}
             stack.Clear()
         Next
         mazeundobutstate = False : mazeredobutstate = False
