@@ -365,12 +365,12 @@ Partial Public Class frmMain
             Case ROMList.JR
                 With dgvc
                     If Not .Tag Is Nothing Then
-                        Dim cCell As cCell = CType(.Tag, cCell)
-                        Dim BitCounter As Integer = CInt(cCell.Value)
+                        Dim cellData As cCell = CType(.Tag, cCell)
+                        Dim byteLoc As Integer = CInt(cellData.Value)
                         Dim offset As Integer
                         ' The remainder is the cell's place in its group of four columns, and each
                         ' group holds one byte at two bits per pixel. Example: column 13 gives
-                        ' offset 1, so columns 12 to 15 are packed into BIN(cCell.Value). Only the
+                        ' offset 1, so columns 12 to 15 are packed into BIN(cellData.Value). Only the
                         ' edited cell's Tag is checked, so all four cells of the group must carry
                         ' a cCell.
                         Math.DivRem(.ColumnIndex, 4, offset)
@@ -381,22 +381,22 @@ Partial Public Class frmMain
                         ' The JR grid runs right to left, so the four cells are taken from the
                         ' highest column down and the joined string is reversed, undoing the
                         ' reversal applied in loadJrPacTitle.
-                        BIN(BitCounter) = ConvertBinarytoNumber( _
+                        BIN(byteLoc) = ConvertBinarytoNumber( _
                         reverseString(cCell1.Tag + cCell2.Tag + cCell3.Tag + cCell4.Tag))
                     End If
                 End With
             Case Else
                 With dgvc
                     If Not .Tag Is Nothing Then
-                        Dim cCell As cCell = CType(.Tag, cCell)
-                        Dim BitCounter As Integer = CInt(cCell.Value)
+                        Dim cellData As cCell = CType(.Tag, cCell)
+                        Dim byteLoc As Integer = CInt(cellData.Value)
                         Dim offset As Integer
                         Math.DivRem(.ColumnIndex, 4, offset)
                         Dim cCell1 As cCell = dgv.Item(.ColumnIndex + 0 - offset, .RowIndex).Tag
                         Dim cCell2 As cCell = CType(dgv.Item(.ColumnIndex + 1 - offset, .RowIndex).Tag, cCell)
                         Dim cCell3 As cCell = dgv.Item(.ColumnIndex + 2 - offset, .RowIndex).Tag
                         Dim cCell4 As cCell = dgv.Item(.ColumnIndex + 3 - offset, .RowIndex).Tag
-                        BIN(BitCounter) = ConvertBinarytoNumber( _
+                        BIN(byteLoc) = ConvertBinarytoNumber( _
                         cCell1.Tag + cCell2.Tag + cCell3.Tag + cCell4.Tag)
                         ' The twin area is refreshed after the byte is written. The twin shares
                         ' this cell's cCell, so it points at the same byte and needs no second
@@ -446,24 +446,24 @@ Partial Public Class frmMain
                 If dgvc.ColumnIndex <> -1 And dgvc.RowIndex <> -1 Then
                     With dgvc
                         If Not .Tag Is Nothing Then
-                            Dim cCell As cCell = CType(.Tag, cCell)
+                            Dim cellData As cCell = CType(.Tag, cCell)
                             Select Case e.KeyCode.ToString
                                 Case "D1"
-                                    .Tag = New cCell(cCell.ColumnIndex, cCell.RowIndex, cCell.Value, Nothing, "00")
+                                    .Tag = New cCell(cellData.ColumnIndex, cellData.RowIndex, cellData.Value, Nothing, "00")
                                     .Style.BackColor = lblColor0.BackColor
                                     ' The 3D border marks the key being pressed, and KeyUp resets
                                     ' all four labels.
                                     lblTitleColor0.BorderStyle = BorderStyle.Fixed3D
                                 Case "D2"
-                                    .Tag = New cCell(cCell.ColumnIndex, cCell.RowIndex, cCell.Value, Nothing, "01")
+                                    .Tag = New cCell(cellData.ColumnIndex, cellData.RowIndex, cellData.Value, Nothing, "01")
                                     .Style.BackColor = lblColor1.BackColor
                                     lblTitleColor1.BorderStyle = BorderStyle.Fixed3D
                                 Case "D3"
-                                    .Tag = New cCell(cCell.ColumnIndex, cCell.RowIndex, cCell.Value, Nothing, "10")
+                                    .Tag = New cCell(cellData.ColumnIndex, cellData.RowIndex, cellData.Value, Nothing, "10")
                                     .Style.BackColor = lblColor2.BackColor
                                     lblTitleColor2.BorderStyle = BorderStyle.Fixed3D
                                 Case "D4"
-                                    .Tag = New cCell(cCell.ColumnIndex, cCell.RowIndex, cCell.Value, Nothing, "11")
+                                    .Tag = New cCell(cellData.ColumnIndex, cellData.RowIndex, cellData.Value, Nothing, "11")
                                     .Style.BackColor = lblColor3.BackColor
                                     lblTitleColor3.BorderStyle = BorderStyle.Fixed3D
                             End Select
